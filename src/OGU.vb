@@ -24,6 +24,8 @@ Public Class OGU
     ''' </summary>
     Public oldList As New Collection
     Public newList As New Collection
+    Public inputDirectory As String = ""
+    Public outputDirectory As String = ""
     Dim messageSize As Integer = 0
 
 #Region "Registration Key"
@@ -317,6 +319,7 @@ Public Class OGU
         Dim exitButton As Boolean       'exit button clicked, used for testing that the message should display for form_closing if false
         Dim autoSave As Boolean         'True/False for saving the file automatically or making user use 'save'
         Dim saveEnabled As Boolean      'True/False if the file should save - THIS CAN BE CALLED BY SAVE BUTTON. Exists for easier auto save ability
+        Dim batchProcessing As Boolean  'True/False for the Settings dialog's batch processing mode
     End Structure
 
     Dim GD As GlobalData                'globals structures
@@ -1101,6 +1104,14 @@ Public Class OGU
         Return result
 
     End Function
+
+    Public Sub SetBatchProcessingMode()
+        GD.batchProcessing = True
+    End Sub
+
+    Public Sub SetSingularProcessingMode()
+        GD.batchProcessing = False
+    End Sub
 
     Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
         loadFile()
