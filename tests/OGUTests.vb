@@ -40,6 +40,10 @@ Public Class OGUTests
         Return String.Join(",", list.Cast(Of GUF).Select(Function(f) f.group & "/" & f.usemtl & "/" & f.face))
     End Function
 
+    Private Shared Function Header() As IEnumerable(Of String)
+        Return CType(GetGD("fileHeader"), Collection).Cast(Of String)()
+    End Function
+
     Private Shared Function Items(list As ListBox) As String()
         Return list.Items.Cast(Of String).ToArray()
     End Function
@@ -50,7 +54,7 @@ Public Class OGUTests
         Assert.Equal("a/x/1,a/y/2,b/x/3,a/x/4", Faces(OGU.oldList))
         Assert.Equal("a/x/1,a/x/4,a/y/2,b/x/3", Faces(OGU.newList))
         Assert.Equal(1, GetGD("objState"))
-        Assert.Equal({"# header", "", "mtllib m.mtl", "v 0 0 0"}, CType(GetGD("fileHeader"), Collection).Cast(Of String))
+        Assert.Equal({"# header", "", "mtllib m.mtl", "v 0 0 0"}, Header())
         Assert.Equal("Processing finished...", OGU.lblStatus.Text)
     End Sub
 
@@ -59,7 +63,7 @@ Public Class OGUTests
         Process({"v 0 0 0", "f 0", "usemtl x", "f 1", "usemtl y", "f 2", "usemtl x", "f 3"})
         Assert.Equal("//0,/x/1,/y/2,/x/3", Faces(OGU.oldList))
         Assert.Equal("//0,/x/1,/x/3,/y/2", Faces(OGU.newList))
-        Assert.Equal({"v 0 0 0"}, CType(GetGD("fileHeader"), Collection).Cast(Of String))
+        Assert.Equal({"v 0 0 0"}, Header())
     End Sub
 
     <Fact>
@@ -67,7 +71,7 @@ Public Class OGUTests
         Process({"v 0 0 0", "f 3", "vn 0 0 1", "f 1", "f 2"})
         Assert.Equal("//3,//1,//2", Faces(OGU.oldList))
         Assert.Equal("//3,//1,//2", Faces(OGU.newList))
-        Assert.Equal({"v 0 0 0", "vn 0 0 1"}, CType(GetGD("fileHeader"), Collection).Cast(Of String))
+        Assert.Equal({"v 0 0 0", "vn 0 0 1"}, Header())
     End Sub
 
     <Fact>
