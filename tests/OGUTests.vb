@@ -9,8 +9,8 @@ Public Class OGUTests
     Private Shared ReadOnly GDField As FieldInfo = GetType(OGU).GetField("GD", Flags)
     Private Shared ReadOnly Grouped As String() = {"# header", "", "mtllib m.mtl", "v 0 0 0", "g a", "usemtl x", "f 1", "usemtl y", "f 2", "g b", "usemtl x", "f 3", "g a", "usemtl x", "f 4"}
 
-    Private Shared Function GetGD(name As String) As Object
-        Return GDField.FieldType.GetField(name, Flags).GetValue(GDField.GetValue(OGU))
+    Private Shared Function GetGD(name As String, Optional form As OGU = Nothing) As Object
+        Return GDField.FieldType.GetField(name, Flags).GetValue(GDField.GetValue(If(form, OGU)))
     End Function
 
     Private Shared Sub SetGD(name As String, value As Object)
@@ -46,6 +46,44 @@ Public Class OGUTests
 
     Private Shared Function Items(list As ListBox) As String()
         Return list.Items.Cast(Of String).ToArray()
+    End Function
+
+    'Runs the call and answers the first modal window it opens: with the result, or, for the open file
+    'dialog, by typing the path into the box beside its Open button. Returns how many it answered.
+    Private Shared Function Answer(result As System.Windows.Forms.DialogResult, act As Action, Optional path As String = Nothing) As Integer
+        Dim answered As Integer = 0
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                answered += 1
+                If path Is Nothing Then
+                    dialog.DialogResult = result
+                Else
+                    Dim all As List(Of Control) = AllControls(dialog)
+                    Dim open As Button = all.OfType(Of Button).First(Function(b) b.Text = "Open")
+                    all.OfType(Of ComboBox).First(Function(c) c.Top = open.Top).Text = path
+                    open.PerformClick()
+                End If
+            End Sub
+        timer.Start()
+        Try
+            act()
+        Finally
+            timer.Dispose()
+        End Try
+        Return answered
+    End Function
+
+    Private Shared Function AllControls(parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each child As Control In parent.Controls
+            all.Add(child)
+            all.AddRange(AllControls(child))
+        Next
+        Return all
     End Function
 
     <Fact>
@@ -137,6 +175,96 @@ Public Class OGUTests
         Assert.Equal("a", Run("get_filename", "C:\m\a.obj"))
         Assert.Equal("a", Run("get_filename", "C:\v.1\a"))
         Assert.Equal("b.c", Run("get_filename", "/x/b.c.obj"))
+    End Sub
+
+    <Fact>
+    Public Sub LoadSetsTheFileOrReturnsOneWhenCancelled()
+        Dim path As String = IO.Path.GetTempPath() & "OGULoad.obj"
+        File.WriteAllLines(path, Grouped)
+        Dim result As Object = Nothing
+        Try
+            Answer(System.Windows.Forms.DialogResult.OK, Sub() result = OGU.loadFile(), path)
+        Finally
+            File.Delete(path)
+        End Try
+        Assert.Equal(0, result)
+        Assert.Equal(path, OGU.lblLoadedFileName.Text)
+        Assert.Equal(path, GetGD("loadedFile"))
+        Assert.Equal("File loaded, waiting to be processed...", OGU.lblStatus.Text)
+
+        Answer(System.Windows.Forms.DialogResult.Cancel, Sub() result = OGU.loadFile())
+        Assert.Equal(1, result)
+    End Sub
+
+    <Fact>
+    Public Sub StopAsksAndStopsOnlyOnOK()
+        OGU.initialize()
+        OGU.lblStatus.Text = "Sorting file..."
+        Answer(System.Windows.Forms.DialogResult.Cancel, Sub() Run("btnStop_Click", Nothing, EventArgs.Empty))
+        Assert.Equal(0, GetGD("stopProcess"))
+        Assert.Equal("Sorting file...", OGU.lblStatus.Text)
+
+        Answer(System.Windows.Forms.DialogResult.OK, Sub() Run("btnStop_Click", Nothing, EventArgs.Empty))
+        Assert.Equal(1, GetGD("stopProcess"))
+        Assert.Equal("Stopped processing...", OGU.lblStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsInDemoOnlyTellsThatItCannotSave()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "OGUSave")
+        Directory.CreateDirectory(folder)
+        File.WriteAllLines(IO.Path.Combine(folder, "a.obj"), Grouped)
+        Dim saved As String = OGU.lblSavedFileName.Text
+        Dim answered As Integer
+        Try
+            SetGD("loadedFile", IO.Path.Combine(folder, "a.obj"))
+            OGU.processFile()
+            answered = Answer(System.Windows.Forms.DialogResult.OK, Sub() Run("btnSave_Click", Nothing, EventArgs.Empty))
+            Assert.Equal({"a.obj"}, Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)))
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+        Assert.Equal(1, answered)
+        Assert.Equal(saved, OGU.lblSavedFileName.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsVersionAndVendorAndClosesOnOK()
+        Run("AboutToolStripMenuItem1_Click", Nothing, EventArgs.Empty)
+        Dim about As abtOGU = abtOGU
+        Assert.True(about.Visible)
+        Assert.Equal("Version 2.03", about.lblVersion.Text)
+        Assert.Equal(OGU.OGU_Vendor, about.lblVendor.Text)
+        about.btnOK.PerformClick()
+        Assert.False(about.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsHelpTextAndClosesOnOK()
+        Run("OGUHelpToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Dim help As HelpBox1 = HelpBox1
+        Assert.True(help.Visible)
+        Assert.Contains("Load", help.txtHelp.Text)
+        help.btnOK.PerformClick()
+        Assert.False(help.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksAndClosesOnlyOnOK()
+        Answer(System.Windows.Forms.DialogResult.Cancel, Sub() OGU.exitOGU())
+        Assert.False(OGU.IsDisposed)
+        Assert.False(CBool(GetGD("exitButton")))
+
+        SetGD("stopProcess", 1)
+        Dim e As New FormClosingEventArgs(CloseReason.UserClosing, False)
+        Answer(System.Windows.Forms.DialogResult.Cancel, Sub() Run("Form_FormClosing", Nothing, e))
+        Assert.True(e.Cancel)
+        Assert.Equal(0, GetGD("stopProcess"))
+
+        Dim form As New OGU()
+        Answer(System.Windows.Forms.DialogResult.OK, Sub() form.exitOGU())
+        Assert.True(CBool(GetGD("exitButton", form)))
+        Assert.True(form.IsDisposed)
     End Sub
 
 End Class
