@@ -23,9 +23,10 @@ Public Class OGUTests
         Return GetType(OGU).GetMethod(name, Flags).Invoke(OGU, args)
     End Function
 
-    'Writes the lines as an OBJ file and processes it as the Process button does.
-    Private Shared Sub Process(lines As String())
-        Dim path As String = IO.Path.GetTempFileName()
+    'Writes the lines as an OBJ file (a temporary one unless a path is given), processes it as the
+    'Process button does and deletes it.
+    Private Shared Sub Process(lines As String(), Optional path As String = Nothing)
+        path = If(path, IO.Path.GetTempFileName())
         File.WriteAllLines(path, lines)
         SetGD("loadedFile", path)
         OGU.processFile()
@@ -213,14 +214,12 @@ Public Class OGUTests
     Public Sub SaveAsInDemoOnlyTellsThatItCannotSave()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "OGUSave")
         Directory.CreateDirectory(folder)
-        File.WriteAllLines(IO.Path.Combine(folder, "a.obj"), Grouped)
         Dim saved As String = OGU.lblSavedFileName.Text
         Dim answered As Integer
         Try
-            SetGD("loadedFile", IO.Path.Combine(folder, "a.obj"))
-            OGU.processFile()
+            Process(Grouped, IO.Path.Combine(folder, "a.obj"))
             answered = Answer(System.Windows.Forms.DialogResult.OK, Sub() Run("btnSave_Click", Nothing, EventArgs.Empty))
-            Assert.Equal({"a.obj"}, Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)))
+            Assert.Empty(Directory.GetFiles(folder))
         Finally
             Directory.Delete(folder, True)
         End Try
