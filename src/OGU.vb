@@ -546,6 +546,12 @@ Public Class OGU
                 'handle any messages that may block the main thread while in processing
                 HandleMessages()
 
+                'if user clicks stop then exit while running
+                If GD.stopProcess = 1 Then
+                    fi.Close()
+                    clearContents()
+                    Exit Sub
+                End If
 
             Loop
 
@@ -557,11 +563,10 @@ Public Class OGU
 
             'Determine the state of the file in order to sort it properly.
             If containsGroups = False And containsMtlUsing = True Then
-                ' Groups with usemtl select state 1 (GSort), usemtl alone selects state 0 (USort),
-                ' and neither selects state 2 (order kept). A file with groups but no usemtl
-                ' matches no branch and keeps state 0.
+                ' Groups, with or without usemtl, select state 1 (GSort), usemtl alone selects
+                ' state 0 (USort), and neither selects state 2 (order kept).
                 objState = 0
-            ElseIf containsGroups = True And containsMtlUsing = True Then
+            ElseIf containsGroups = True Then
                 objState = 1
             ElseIf containsGroups = False And containsMtlUsing = False Then
                 objState = 2
@@ -662,8 +667,8 @@ Public Class OGU
 
             'DONE SORTING, so exit that thread if user clicks stop
             If GD.stopProcess = 1 Then
-                ' USort never checks the stop flag, so a stop requested during it takes effect at
-                ' this check.
+                ' USort and GSort stop early when the flag is set, so a stop during the sort ends
+                ' the run at this check.
                 clearContents()
                 Exit Sub
             End If
@@ -747,17 +752,19 @@ Public Class OGU
                 Dim face As GUF = CType(item, GUF)
 
                 ' A new group writes a g line and its usemtl line together, even when the material
-                ' matches the previous group. In state 0 every group is empty, like the starting
-                ' currentGroup, so no g line is written and only material changes appear. In state
-                ' 2 neither line appears.
+                ' matches the previous group, but no usemtl line for faces without a material. In
+                ' state 0 every group is empty, like the starting currentGroup, so no g line is
+                ' written and only material changes appear. In state 2 neither line appears.
                 If face.group <> currentGroup Then        'now a group contains a usemtl, whether in the inital or second process
 
                     currentGroup = face.group
                     currentMtlLib = face.usemtl
                     file.Write("g " & currentGroup)
                     file.Write(Cr)
-                    file.Write("usemtl " & currentMtlLib)
-                    file.Write(Cr)
+                    If currentMtlLib <> String.Empty Then
+                        file.Write("usemtl " & currentMtlLib)
+                        file.Write(Cr)
+                    End If
 
                 Else
 
@@ -887,6 +894,11 @@ Public Class OGU
                     UpdateProgressBar(counter)
                 End If
 
+                'User canceled Sort - Exit
+                If GD.stopProcess = 1 Then
+                    Exit Sub
+                End If
+
             Next
 
             lastGroup = String.Empty
@@ -903,7 +915,9 @@ Public Class OGU
     ''' through USort. Within one group and material the original order is kept.
     ''' </summary>
     Public Sub GSort(ByRef list As Collection)
-        Dim group As String = String.Empty
+        ' Nothing until a pass takes its group, since faces before the first g line have the
+        ' empty group.
+        Dim group As String = Nothing
         Dim newEmptyGroup As New Collection
         Dim notted As New Collection
         Dim Grouped As New Collection
@@ -918,7 +932,7 @@ Public Class OGU
 
                 Dim line As GUF = CType(lines, GUF)
 
-                If group = String.Empty Then
+                If group Is Nothing Then
                     group = line.group
                 End If
 
@@ -949,7 +963,7 @@ Public Class OGU
 
             Next
 
-            group = String.Empty
+            group = Nothing
             USort(Grouped)
             ' USort has just replaced totalLines with the group's size. Restoring the whole count
             ' keeps the progress fraction right.
@@ -1030,6 +1044,10 @@ Public Class OGU
             'now set global variables and text boxes
             If fd.FileName <> "" Then
                 mnuViewPreviewFileStructure.Enabled = False
+                'a load during a run stops that run, so Process starts the next run alone
+                If btnStop.Enabled Then GD.stopProcess = 1
+                btnStop.Enabled = False
+                mnuExecuteStop.Enabled = False
                 GD.loadedFile = fd.FileName
                 lblLoadedFileName.Text = fd.FileName
                 btnProcess.Enabled = True

@@ -95,6 +95,10 @@ Public Class OGUTests
         Assert.Equal(1, GetGD("objState"))
         Assert.Equal({"# header", "", "mtllib m.mtl", "v 0 0 0"}, Header())
         Assert.Equal("Processing finished...", OGU.lblStatus.Text)
+
+        Process({"g a", "f 1", "g b", "f 2", "g a", "f 3"})
+        Assert.Equal(1, GetGD("objState"))
+        Assert.Equal("a//1,a//3,b//2", Faces(OGU.newList))
     End Sub
 
     <Fact>
