@@ -460,17 +460,17 @@ Public Class OGU
     Public Sub processFile()
 
         Dim currentBlock As GUF
-        CurrentBlock = Nothing
+        currentBlock = Nothing
 
         Dim totalLines As Double = 0
-        Dim tmpResult As String
+        Dim lineType As String
         Dim result As String
         Dim lines As New Collection
         Dim header As New Collection
         Dim body As New Collection
         Dim objState As Integer = 0       '0 objects with groups, 1 objects w/o groups, 2 objects w/o objects
-        Dim firstLine As String = String.Empty
-        Dim currentLine As String = String.Empty
+        Dim currentGroup As String = String.Empty
+        Dim currentUsemtl As String = String.Empty
         Dim currentLineNumber As Integer = 0
         Dim containsGroups As Boolean = False
         Dim containsMtlUsing As Boolean = False
@@ -520,23 +520,23 @@ Public Class OGU
 
                 result = fi.ReadLine
                 If result.Length = 0 Then
-                    tmpResult = ""
+                    lineType = ""
                 Else
-                    tmpResult = result.Substring(0, 1)
+                    lineType = result.Substring(0, 1)
                 End If
 
                 ' Lines are classified by their first character only. Any line starting with g, u
                 ' or f is kept for sorting. Everything else, blank lines included, goes to the
                 ' header and is written back unchanged ahead of the faces.
-                If tmpResult = "g" Then
+                If lineType = "g" Then
                     containsGroups = True
                     lines.Add(result)
                     totalLines += 1
-                ElseIf tmpResult = "u" Then
+                ElseIf lineType = "u" Then
                     containsMtlUsing = True
                     lines.Add(result)
                     totalLines += 1
-                ElseIf tmpResult = "f" Then
+                ElseIf lineType = "f" Then
                     lines.Add(result)
                     totalLines += 1
                 Else
@@ -574,34 +574,28 @@ Public Class OGU
             GD.objState = objState
 
             'Based on the file state, sort the file accordingly
-            Dim face As String = String.Empty
 
             'second for statement for sorting
-            For Each res As String In lines
-
-                result = res
+            For Each result In lines
 
                 If result.Length = 0 Then
-                    tmpResult = ""
+                    lineType = ""
                 Else
-                    tmpResult = result.Substring(0, 1)
+                    lineType = result.Substring(0, 1)
                 End If
 
                 ''0 objects with groups, 1 objects w/o groups, 2 objects w/o objects
                 If objState = 0 Then        'objects w/ groups
 
-                    If tmpResult = "u" Then
-                        ' Same as Substring(7), dropping "usemtl ". A u line shorter than seven
-                        ' characters throws here. The Substring(2) calls below drop "f " or "g "
-                        ' the same way.
-                        face = result.Substring(result.Length - (result.Length - 7))        'remove usemtl from string
-                        currentLine = face
-                    ElseIf tmpResult = "f" Then
-                        face = result.Substring(result.Length - (result.Length - 2))        'remove face notation from string
+                    If lineType = "u" Then
+                        ' Substring(7) drops "usemtl ". A u line shorter than seven characters
+                        ' throws here. The Substring(2) calls below drop "f " or "g " the same way.
+                        currentUsemtl = result.Substring(7)        'remove usemtl from string
+                    ElseIf lineType = "f" Then
                         currentBlock.group = String.Empty
                         ' Faces before the first usemtl get an empty material.
-                        currentBlock.usemtl = currentLine
-                        currentBlock.face = face
+                        currentBlock.usemtl = currentUsemtl
+                        currentBlock.face = result.Substring(2)        'remove face notation from string
                         ' GUF is a structure, so Add stores a copy. Reusing currentBlock for the
                         ' next face does not alter faces already added.
                         body.Add(currentBlock)
@@ -609,28 +603,24 @@ Public Class OGU
 
                 ElseIf objState = 1 Then    'objects w/o groups
 
-                    If tmpResult = "g" Then
-                        face = result.Substring(result.Length - (result.Length - 2))        'remove object notation from string
-                        firstLine = face
-                    ElseIf tmpResult = "u" Then
-                        face = result.Substring(result.Length - (result.Length - 7))        'remove usemtl from string
-                        currentLine = face
-                    ElseIf tmpResult = "f" Then
-                        face = result.Substring(result.Length - (result.Length - 2))        'remove face notation from string
+                    If lineType = "g" Then
+                        currentGroup = result.Substring(2)        'remove object notation from string
+                    ElseIf lineType = "u" Then
+                        currentUsemtl = result.Substring(7)        'remove usemtl from string
+                    ElseIf lineType = "f" Then
                         ' Faces before the first g line get an empty group.
-                        currentBlock.group = firstLine
-                        currentBlock.usemtl = currentLine
-                        currentBlock.face = face
+                        currentBlock.group = currentGroup
+                        currentBlock.usemtl = currentUsemtl
+                        currentBlock.face = result.Substring(2)        'remove face notation from string
                         body.Add(currentBlock)
                     End If
 
                 ElseIf objState = 2 Then    'objects standing alone (no groups, no usemtl)
 
-                    If tmpResult = "f" Then
-                        face = result.Substring(result.Length - (result.Length - 2))        'remove face notation from string
+                    If lineType = "f" Then
                         currentBlock.group = String.Empty
                         currentBlock.usemtl = String.Empty
-                        currentBlock.face = face
+                        currentBlock.face = result.Substring(2)        'remove face notation from string
                         body.Add(currentBlock)
                     End If
 
