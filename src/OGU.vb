@@ -708,9 +708,8 @@ Public Class OGU
     ''' </summary>
     Public Sub writeToFile(ByRef listHeader As Collection, ByRef list As Collection)
 
-        Dim Cr As Char = Chr(10)
         Dim currentGroup As String = String.Empty
-        Dim currentMtlLib As String = String.Empty
+        Dim currentUsemtl As String = String.Empty
         Dim counter As Integer = 0
         Dim file As System.IO.StreamWriter
 
@@ -725,7 +724,7 @@ Public Class OGU
             'first, write any header comments or statements prior to object or face declaration
             For Each comment In listHeader
                 file.Write(comment)
-                file.Write(Cr)
+                file.Write(vbLf)
                 counter += 1
                 UpdateProgressBar(counter)
                 If GD.stopProcess = 1 Then
@@ -748,28 +747,28 @@ Public Class OGU
                 If face.group <> currentGroup Then        'now a group contains a usemtl, whether in the inital or second process
 
                     currentGroup = face.group
-                    currentMtlLib = face.usemtl
+                    currentUsemtl = face.usemtl
                     file.Write("g " & currentGroup)
-                    file.Write(Cr)
-                    If currentMtlLib <> String.Empty Then
-                        file.Write("usemtl " & currentMtlLib)
-                        file.Write(Cr)
+                    file.Write(vbLf)
+                    If currentUsemtl <> String.Empty Then
+                        file.Write("usemtl " & currentUsemtl)
+                        file.Write(vbLf)
                     End If
 
                 Else
 
-                    If face.usemtl <> currentMtlLib Then
+                    If face.usemtl <> currentUsemtl Then
 
-                        currentMtlLib = face.usemtl
-                        file.Write("usemtl " & currentMtlLib)
-                        file.Write(Cr)
+                        currentUsemtl = face.usemtl
+                        file.Write("usemtl " & currentUsemtl)
+                        file.Write(vbLf)
 
                     End If
 
                 End If
 
                 file.Write("f " & face.face)
-                file.Write(Cr)
+                file.Write(vbLf)
 
                 'handle any messages that may block the main thread while in processing
                 HandleMessages()
