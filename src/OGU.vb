@@ -844,15 +844,13 @@ Public Class OGU
     ''' <summary>
     ''' Orders faces by material, with materials in order of first appearance and faces within a
     ''' material in their original order. Each pass takes the material of the first remaining face,
-    ''' moves every face with that material to newList, and keeps the rest for the next pass.
+    ''' moves every face with that material to sortedList, and keeps the rest for the next pass.
     ''' Example: materials a, b, a, c give a, a, b, c.
     ''' </summary>
     Public Sub USort(ByRef list As Collection)
-        Dim lastGroup As String = String.Empty
-        Dim newEmptyUList As New Collection
-        ' This local newList hides the class field of the same name. The field is not touched
-        ' here.
-        Dim newList As New Collection
+        Dim material As String = String.Empty
+        Dim otherMaterials As New Collection
+        Dim sortedList As New Collection
         Dim counter As Integer = 0
 
         ' Sets totalLines to this list's size. GSort restores its own total after each call.
@@ -864,15 +862,15 @@ Public Class OGU
 
                 Dim line As GUF = CType(item, GUF)
 
-                If lastGroup = String.Empty Then
-                    lastGroup = line.usemtl
+                If material = String.Empty Then
+                    material = line.usemtl
                 End If
 
-                If line.usemtl = lastGroup Then
-                    newList.Add(line)
+                If line.usemtl = material Then
+                    sortedList.Add(line)
                     counter += 1
                 Else
-                    newEmptyUList.Add(line)
+                    otherMaterials.Add(line)
                 End If
 
                 HandleMessages()
@@ -890,12 +888,12 @@ Public Class OGU
 
             Next
 
-            lastGroup = String.Empty
-            copyList(list, newEmptyUList)
+            material = String.Empty
+            copyList(list, otherMaterials)
 
         Loop
 
-        copyList(list, newList)
+        copyList(list, sortedList)
 
     End Sub
 
@@ -907,8 +905,8 @@ Public Class OGU
         ' Nothing until a pass takes its group, since faces before the first g line have the
         ' empty group.
         Dim group As String = Nothing
-        Dim newEmptyGroup As New Collection
-        Dim notted As New Collection
+        Dim sortedList As New Collection
+        Dim otherGroups As New Collection
         Dim Grouped As New Collection
         Dim counter As Integer = 0
         Dim totalLine As Integer = list.Count
@@ -917,9 +915,9 @@ Public Class OGU
 
         Do While list.Count > 0
 
-            For Each lines In list
+            For Each item In list
 
-                Dim line As GUF = CType(lines, GUF)
+                Dim line As GUF = CType(item, GUF)
 
                 If group Is Nothing Then
                     group = line.group
@@ -931,7 +929,7 @@ Public Class OGU
 
                 Else
 
-                    notted.Add(line)
+                    otherGroups.Add(line)
 
                 End If
 
@@ -943,9 +941,9 @@ Public Class OGU
                 If GD.stopProcess = 1 Then
                     ' On stop, the groups already sorted are discarded. The caller sees the stop
                     ' flag and clears everything.
-                    notted.Clear()
+                    otherGroups.Clear()
                     Grouped.Clear()
-                    newEmptyGroup.Clear()
+                    sortedList.Clear()
                     Exit Sub
                 End If
 
@@ -958,12 +956,12 @@ Public Class OGU
             ' keeps the progress fraction right.
             GD.totalLines = totalLine
             ' addList empties Grouped, so the next pass starts with it empty.
-            addList(newEmptyGroup, Grouped)
-            copyList(list, notted)
+            addList(sortedList, Grouped)
+            copyList(list, otherGroups)
 
         Loop
 
-        copyList(list, newEmptyGroup)
+        copyList(list, sortedList)
 
     End Sub
 
