@@ -5,40 +5,40 @@ Public Class ViewFiles
     End Sub
 
     Sub showFilesContents()
-        Dim tmp As String = String.Empty
-        Dim old_tmp As String = String.Empty
+        Dim currentGroup As String = String.Empty
+        Dim currentUsemtl As String = String.Empty
         Dim T As GUF
         lbOldFile.Items.Clear()
         lbNewFile.Items.Clear()
         For Each T In OGU.oldList
-            If T.group <> tmp Then
+            If T.group <> currentGroup Then
                 ' No blank separator before the first group header.
-                If tmp <> String.Empty Then
+                If currentGroup <> String.Empty Then
                     lbOldFile.Items.Add("")
                 End If
-                tmp = T.group
+                currentGroup = T.group
                 lbOldFile.Items.Add("g " & T.group)
             End If
-            ' old_tmp survives group changes, so a group starting with the previous material gets
-            ' no usemtl line.
-            If T.usemtl <> old_tmp Then
-                old_tmp = T.usemtl
+            ' currentUsemtl survives group changes, so a group starting with the previous
+            ' material gets no usemtl line.
+            If T.usemtl <> currentUsemtl Then
+                currentUsemtl = T.usemtl
                 lbOldFile.Items.Add("     usemtl " & T.usemtl)
             End If
         Next
         ' Reset so the new list doesn't inherit the old list's last group and material.
-        tmp = String.Empty
-        old_tmp = String.Empty
+        currentGroup = String.Empty
+        currentUsemtl = String.Empty
         For Each R As GUF In OGU.newList
-            If R.group <> tmp Then
-                If tmp <> String.Empty Then
+            If R.group <> currentGroup Then
+                If currentGroup <> String.Empty Then
                     lbNewFile.Items.Add("")
                 End If
-                tmp = R.group
+                currentGroup = R.group
                 lbNewFile.Items.Add("g " & R.group)
             End If
-            If R.usemtl <> old_tmp Then
-                old_tmp = R.usemtl
+            If R.usemtl <> currentUsemtl Then
+                currentUsemtl = R.usemtl
                 lbNewFile.Items.Add("     usemtl " & R.usemtl)
             End If
         Next
