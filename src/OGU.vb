@@ -1180,9 +1180,8 @@ Public Class OGU
     Public Sub UpdateProgressBar(ByVal currentLine As Integer)
         'determines percentage of process then updates progress bar
 
-        Dim currentLineD As Double = currentLine
-        Dim percent As Double = currentLineD / GD.totalLines    'set to Double in order to get decimal value for percentage
-        Dim value As Double = percent * 1000
+        Dim percent As Double = currentLine / GD.totalLines    'set to Double in order to get decimal value for percentage
+        Dim value As Double = percent * pbProgress.Maximum
 
         If value <= pbProgress.Maximum Then
             pbProgress.Value = CInt(value)
